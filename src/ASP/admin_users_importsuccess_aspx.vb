@@ -36,7 +36,7 @@ Namespace ASP
         End Property
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control2() As System.Web.UI.HtmlControls.HtmlLink
+        Private Function __BuildControlStylesheetLink() As System.Web.UI.HtmlControls.HtmlLink
             Dim link As New System.Web.UI.HtmlControls.HtmlLink()
             link.Href = "~/App_Themes/stylesheet-8000.css"
             DirectCast(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
@@ -45,7 +45,7 @@ Namespace ASP
         End Function
 
         <DebuggerNonUserCode()>
-        Private Function __BuildControl__control3() As System.Web.UI.HtmlControls.HtmlTitle
+        Private Function __BuildControlTitle() As System.Web.UI.HtmlControls.HtmlTitle
             Dim title As New System.Web.UI.HtmlControls.HtmlTitle()
             Return title
         End Function
@@ -63,13 +63,13 @@ Namespace ASP
             Dim head As New System.Web.UI.HtmlControls.HtmlHead("head")
             Head1 = head
             head.ID = "Head1"
-            Dim link As System.Web.UI.HtmlControls.HtmlLink = __BuildControl__control2()
+            Dim link As System.Web.UI.HtmlControls.HtmlLink = __BuildControlStylesheetLink()
             Dim title As System.Web.UI.HtmlControls.HtmlTitle
             Dim literal As System.Web.UI.WebControls.Literal
             Dim parser As IParserAccessor = head
             parser.AddParsedSubObject(link)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "<script type=""text/javascript"" src=""/App_JScript/jquery-1.9.1.min.js""></script>" & vbCrLf & "<script type=""text/javascript"" src=""/App_JScript/cs_library-8136.min.js""></script>" & vbCrLf))
-            title = __BuildControl__control3()
+            title = __BuildControlTitle()
             parser.AddParsedSubObject(title)
             literal = __BuildControllitHead()
             parser.AddParsedSubObject(literal)
