@@ -46,8 +46,7 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlTitle() As System.Web.UI.HtmlControls.HtmlTitle
-            Dim title As New System.Web.UI.HtmlControls.HtmlTitle()
-            Return title
+            Return New System.Web.UI.HtmlControls.HtmlTitle()
         End Function
 
         <DebuggerNonUserCode()>
@@ -64,14 +63,12 @@ Namespace ASP
             Head1 = head
             head.ID = "Head1"
             Dim link As System.Web.UI.HtmlControls.HtmlLink = __BuildControlStylesheetLink()
-            Dim title As System.Web.UI.HtmlControls.HtmlTitle
-            Dim literal As System.Web.UI.WebControls.Literal
             Dim parser As IParserAccessor = head
             parser.AddParsedSubObject(link)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "<script type=""text/javascript"" src=""/App_JScript/jquery-1.9.1.min.js""></script>" & vbCrLf & "<script type=""text/javascript"" src=""/App_JScript/cs_library-8136.min.js""></script>" & vbCrLf))
-            title = __BuildControlTitle()
+            Dim title As System.Web.UI.HtmlControls.HtmlTitle = __BuildControlTitle()
             parser.AddParsedSubObject(title)
-            literal = __BuildControllitHead()
+            Dim literal As System.Web.UI.WebControls.Literal = __BuildControllitHead()
             parser.AddParsedSubObject(literal)
             Return head
         End Function
@@ -146,19 +143,16 @@ Namespace ASP
             MainPanel = panel
             panel.ApplyStyleSheetSkin(Me)
             panel.ID = "MainPanel"
-            Dim image As System.Web.UI.WebControls.Image
-            Dim codeBlock As Telerik.Web.UI.RadCodeBlock
-            Dim parser As IParserAccessor
             ' 100% width and height make the panel fill the outer page container.
             panel.Width = New System.Web.UI.WebControls.Unit(100.0R, System.Web.UI.WebControls.UnitType.Percentage)
             panel.Height = New System.Web.UI.WebControls.Unit(100.0R, System.Web.UI.WebControls.UnitType.Percentage)
             panel.CssClass = "mainPanel"
-            parser = panel
+            Dim parser As IParserAccessor = panel
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        <div id=""innerPageContainer"" class=""innerPageContainer"" style=""overflow: visible;"">" & vbCrLf & "            <div id=""paddingContainer"" class=""paddingContainer"">" & vbCrLf & "         <div class=""title"">"))
-            image = __BuildControlImage2()
+            Dim image As System.Web.UI.WebControls.Image = __BuildControlImage2()
             parser.AddParsedSubObject(image)
             parser.AddParsedSubObject(New LiteralControl("&nbsp;Import Successful</div> " & vbCrLf & "    <div class=""line"" style=""width: 180px;""></div>  " & vbCrLf & "        <table border=""0"" cellpadding=""0"" cellspacing=""0"">" & vbCrLf & "      <tr>" & vbCrLf & "        <td>" & vbCrLf & "        "))
-            codeBlock = __BuildControlRadCodeBlock1()
+            Dim codeBlock As Telerik.Web.UI.RadCodeBlock = __BuildControlRadCodeBlock1()
             parser.AddParsedSubObject(codeBlock)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        <br /></td>" & vbCrLf & "      </tr>" & vbCrLf & "      </table>" & vbCrLf & "      </div>" & vbCrLf & "            </div>" & vbCrLf & "        "))
             Return panel
@@ -169,14 +163,12 @@ Namespace ASP
             Dim form As New System.Web.UI.HtmlControls.HtmlForm()
             form1 = form
             form.ID = "form1"
-            Dim manager As Telerik.Web.UI.RadScriptManager
-            Dim panel As Telerik.Web.UI.RadAjaxPanel
             Dim parser As IParserAccessor = form
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
-            manager = __BuildControlRadScriptManager1()
+            Dim manager As Telerik.Web.UI.RadScriptManager = __BuildControlRadScriptManager1()
             parser.AddParsedSubObject(manager)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "     <div id=""outerPageContainer"" class=""outerPageContainer"" style=""overflow: auto;"">" & vbCrLf & "        "))
-            panel = __BuildControlMainPanel()
+            Dim panel As Telerik.Web.UI.RadAjaxPanel = __BuildControlMainPanel()
             parser.AddParsedSubObject(panel)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "     </div>" & vbCrLf & "    "))
             Return form
@@ -188,14 +180,12 @@ Namespace ASP
             __ctrl.ViewStateEncryptionMode = ViewStateEncryptionMode.Always
             ' Culture is initialized before any control is built.
             InitializeCulture()
-            Dim head As System.Web.UI.HtmlControls.HtmlHead
-            Dim form As System.Web.UI.HtmlControls.HtmlForm
             Dim parser As IParserAccessor = __ctrl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html>" & vbCrLf & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"">" & vbCrLf))
-            head = __BuildControlHead1()
+            Dim head As System.Web.UI.HtmlControls.HtmlHead = __BuildControlHead1()
             parser.AddParsedSubObject(head)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "<body>" & vbCrLf & "    "))
-            form = __BuildControlform1()
+            Dim form As System.Web.UI.HtmlControls.HtmlForm = __BuildControlform1()
             parser.AddParsedSubObject(form)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "</body>" & vbCrLf & "</html>"))
         End Sub
